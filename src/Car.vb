@@ -5,7 +5,7 @@ Imports System.Data.SqlClient
 ''' </summary>
 Public Class Car
     ' fields
-    Private vehicleMaint As String = "Server=.\SQLExpress;AttachDbFilename=C:\Program Files\Microsoft SQL Server\MSSQL11.SQLEXPRESS\MSSQL\DATA\VehicleMaintPro.mdf;Database=VehicleMaintPro;Trusted_Connection=Yes;"
+    Private vehicleMaint As String = ConfigurationManager.ConnectionStrings("VehicleMaintPro").ConnectionString
     Private m_CarMake As String
     Private m_CarModel As String
     Private m_CarYear As String

@@ -6,10 +6,9 @@ Imports System.Data.SqlClient
 ''' </summary>
 Public Class Services
     ''' <summary>
-    ''' Attaches the database file at this fixed path to the local SQLExpress instance and signs in
-    ''' with the Windows account.
+    ''' The VehicleMaintPro connection string of the program's App.config.
     ''' </summary>
-    Dim vehicleMaint As String = "Server=.\SQLExpress;AttachDbFilename=C:\Program Files\Microsoft SQL Server\MSSQL11.SQLEXPRESS\MSSQL\DATA\VehicleMaintPro.mdf;Database=VehicleMaintPro;Trusted_Connection=Yes;"
+    Dim vehicleMaint As String = ConfigurationManager.ConnectionStrings("VehicleMaintPro").ConnectionString
 
    
     ''' <summary>
