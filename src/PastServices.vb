@@ -1,5 +1,4 @@
 Public Class PastServices
-    Dim asysdb As String = "Provider=OraOLEDB.oracle;DataSource=asysdb;User Id=sysadmin;Password=YOUR_PASSWORD"
     Dim intAirCount As Integer
     Dim intOilCount As Integer
     Dim intServMiscCount As Integer
@@ -9,7 +8,6 @@ Public Class PastServices
     ''' A single Services instance serves all three lists for the life of this form.
     ''' </summary>
     Dim service As New Services()
-    Dim myConnection As OleDb.OleDbConnection = New OleDb.OleDbConnection(asysdb)
 
     Private Sub btnShowMisc_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnShowMisc.Click
         ' AddRange appends, so the button stays disabled until Clear empties the list; otherwise a
