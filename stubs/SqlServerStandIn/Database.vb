@@ -6,7 +6,6 @@ Imports Microsoft.Data.Sqlite
 
 Public Enum ColumnType
     Int
-    BigInt
     Real
     Float
     DateTime
@@ -67,7 +66,7 @@ Public Class Database
         db.CreateFunction("getdate", Function() Now.ToString(Stored, Invariant))
         db.CreateFunction("sqlserver_datetime", Function(value As Object) If(IsNull(value), DBNull.Value, CObj(ToStored(value))))
         db.CreateFunction("sqlserver_text", Function(value As Object) If(IsNull(value), DBNull.Value, CObj(DefaultText(ToDate(value)))))
-        db.CreateFunction("convert", Function(type As String, value As Object, style As Long) If(IsNull(value), DBNull.Value, CObj(ConvertToText(type, value, style))))
+        db.CreateFunction("convert", Function(value As Object, style As Long) If(IsNull(value), DBNull.Value, CObj(ConvertToText(value, style))))
         db.CreateFunction("dateadd", Function(part As String, number As Long, value As Object) If(IsNull(value), DBNull.Value, CObj(AddMonths(part, number, value))))
         Return db
     End Function
@@ -131,9 +130,7 @@ Public Class Database
         If declared.Contains("char") Then Return ColumnType.NVarChar
         If declared = "real" Then Return ColumnType.Real
         If declared.Contains("float") OrElse values.Any(Function(v) TypeOf v Is Double) Then Return ColumnType.Float
-        If declared.Contains("int") OrElse (values.Count > 0 AndAlso values.All(Function(v) TypeOf v Is Long)) Then
-            Return If(values.All(Function(v) CLng(v) >= Integer.MinValue AndAlso CLng(v) <= Integer.MaxValue), ColumnType.Int, ColumnType.BigInt)
-        End If
+        If declared.Contains("int") OrElse (values.Count > 0 AndAlso values.All(Function(v) TypeOf v Is Long)) Then Return ColumnType.Int
         If values.Count > 0 AndAlso values.All(Function(v) StoredForm.IsMatch(CStr(v))) Then Return ColumnType.DateTime
         Return ColumnType.NVarChar
     End Function
@@ -149,13 +146,13 @@ Public Class Database
                                                                       Return ChrW(1) & (literals.Count - 1) & ChrW(2)
                                                                   End Function)
         Const options As RegexOptions = RegexOptions.IgnoreCase
-        ' convert(varchar(10), x, 110): the target type goes in as text
-        text = Regex.Replace(text, "\bconvert\s*\(\s*(n?varchar\s*(?:\(\s*\d+\s*\))?)\s*,", "convert('$1',", options)
+        ' convert(varchar(10), x, 110) becomes convert(x, 110)
+        text = Regex.Replace(text, "\bconvert\s*\(\s*n?varchar\s*(?:\(\s*\d+\s*\))?\s*,", "convert(", options)
         ' cast(datetime as varchar) and a datetime compared with like use the default text form
         text = Regex.Replace(text, "\bcast\s*\(\s*(\w+)\s+as\s+n?varchar\s*(?:\(\s*\d+\s*\))?\s*\)",
                              Function(m) If(dateColumns.Contains(m.Groups(1).Value), "sqlserver_text(" & m.Groups(1).Value & ")", "cast(" & m.Groups(1).Value & " as text)"), options)
-        text = Regex.Replace(text, "\b(\w+)(\s+not)?\s+like\b",
-                             Function(m) If(dateColumns.Contains(m.Groups(1).Value), "sqlserver_text(" & m.Groups(1).Value & ")" & m.Groups(2).Value & " like", m.Value), options)
+        text = Regex.Replace(text, "\b(\w+)\s+like\b",
+                             Function(m) If(dateColumns.Contains(m.Groups(1).Value), "sqlserver_text(" & m.Groups(1).Value & ") like", m.Value), options)
         text = Regex.Replace(text, "\bsubstring\s*\(", "substr(", options)
         text = Regex.Replace(text, "\bdateadd\s*\(\s*(\w+)\s*,", "dateadd('$1',", options)
         ' + joins strings: a + next to a string literal or a string parameter
@@ -186,7 +183,7 @@ Public Class Database
         Throw New FormatException("Conversion failed when converting date and/or time from character string.")
     End Function
 
-    Public Shared Function ToStored(value As Object) As String
+    Private Shared Function ToStored(value As Object) As String
         Return ToDate(value).ToString(Stored, Invariant)
     End Function
 
@@ -200,19 +197,11 @@ Public Class Database
     End Function
 
     ''' <summary>
-    ''' convert to varchar: style 110 is mm-dd-yyyy, the time dropped; cut to the type's length.
+    ''' convert of a datetime to varchar in style 110: mm-dd-yyyy, the time dropped.
     ''' </summary>
-    Private Shared Function ConvertToText(type As String, value As Object, style As Long) As String
-        Dim text As String
-        If style = 110 Then
-            text = ToDate(value).ToString("MM-dd-yyyy", Invariant)
-        ElseIf style = 0 OrElse style = 100 Then
-            text = DefaultText(ToDate(value))
-        Else
-            Throw New FormatException(style & " is not a valid style number when converting from datetime to a character string.")
-        End If
-        Dim length As Match = Regex.Match(type, "\d+")
-        Return If(length.Success AndAlso CInt(length.Value) < text.Length, text.Substring(0, CInt(length.Value)), text)
+    Private Shared Function ConvertToText(value As Object, style As Long) As String
+        If style <> 110 Then Throw New FormatException(style & " is not a style that the stand-in serves.")
+        Return ToDate(value).ToString("MM-dd-yyyy", Invariant)
     End Function
 
     ''' <summary>

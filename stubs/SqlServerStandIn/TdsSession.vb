@@ -189,27 +189,20 @@ Public Class TdsSession
         Dim type As Byte = r.ReadByte()
         Dim value As Object = DBNull.Value
         Select Case type
-            Case &H26, &H68, &H6D, &H6F ' INTN, BITN, FLTN, DATETIMN
+            Case &H6D, &H6F ' FLTN (real, float), DATETIMN
                 r.ReadByte()
                 Dim length As Byte = r.ReadByte()
                 If length = 0 Then
                 ElseIf type = &H6D Then
                     value = If(length = 4, CDbl(r.ReadSingle()), r.ReadDouble())
-                ElseIf type = &H6F Then
-                    value = If(length = 8, Day0.AddDays(r.ReadInt32()).AddMilliseconds(Math.Round(r.ReadUInt32() * 10 / 3.0)),
-                                           Day0.AddDays(r.ReadUInt16()).AddMinutes(r.ReadUInt16()))
                 Else
-                    Dim bytes(7) As Byte
-                    r.Read(bytes, 0, length)
-                    value = If(length = 1 AndAlso type = &H26, bytes(0), BitConverter.ToInt64(bytes, 0))
+                    value = Day0.AddDays(r.ReadInt32()).AddMilliseconds(Math.Round(r.ReadUInt32() * 10 / 3.0))
                 End If
-            Case &HE7, &HEF, &HA7, &HAF ' NVARCHAR, NCHAR, VARCHAR, CHAR
+            Case &HE7 ' NVARCHAR
                 Dim maxLength As UShort = r.ReadUInt16()
                 r.ReadBytes(5)
                 Dim bytes As Byte() = If(maxLength = &HFFFF, ReadPartLengthPrefixed(r), ReadShortPrefixed(r))
-                If bytes IsNot Nothing Then
-                    value = If(type = &HE7 OrElse type = &HEF, Encoding.Unicode, Encoding.Latin1).GetString(bytes)
-                End If
+                If bytes IsNot Nothing Then value = Encoding.Unicode.GetString(bytes)
             Case Else
                 Throw New IOException("parameter type 0x" & type.ToString("X2") & " is not served")
         End Select
@@ -270,7 +263,6 @@ Public Class TdsSession
             w.Write(CUShort(1))
             Select Case result.Types(i)
                 Case ColumnType.Int : w.Write(New Byte() {&H26, 4})
-                Case ColumnType.BigInt : w.Write(New Byte() {&H26, 8})
                 Case ColumnType.Real : w.Write(New Byte() {&H6D, 4})
                 Case ColumnType.Float : w.Write(New Byte() {&H6D, 8})
                 Case ColumnType.DateTime : w.Write(New Byte() {&H6F, 8})
@@ -293,9 +285,6 @@ Public Class TdsSession
                     Case ColumnType.Int
                         w.Write(CByte(4))
                         w.Write(CInt(value))
-                    Case ColumnType.BigInt
-                        w.Write(CByte(8))
-                        w.Write(CLng(value))
                     Case ColumnType.Real
                         w.Write(CByte(4))
                         w.Write(CSng(value))
