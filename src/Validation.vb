@@ -46,11 +46,11 @@ Public Class Validation
         End If
     End Function
     ''' <summary>
-    ''' CInt throws on non-numeric text, so IsNumber must pass first. CInt rounds, so "0.4" becomes
-    ''' 0 and is rejected, while "2.5" becomes 2 and passes.
+    ''' CDbl throws on non-numeric text, so IsNumber must pass first. The value is rounded to a
+    ''' whole number, so "0.4" becomes 0 and is rejected, while "2.5" becomes 2 and passes.
     ''' </summary>
     Public Shared Function IsNotNegative(ByVal textbox As TextBox, ByVal name As String) As Boolean
-        If CInt(textbox.Text.Trim()) <= 0 Then
+        If Math.Round(CDbl(textbox.Text.Trim())) <= 0 Then
             MessageBox.Show("The " & name & " textbox cannot be equal to or less than zero.", "Entry Error")
             textbox.Focus()
             textbox.SelectAll

@@ -39,6 +39,18 @@ Public Class AirFilterTests
     End Sub
 
     <Fact>
+    Public Sub AMileageBeyondTheIntegerRangeIsStored()
+        Dim form As AirFilter = OpenForm()
+        form.txtCurrentMiles.Text = "99999999999"
+        form.txtDateAirFilterChanged.Text = "03/14/2013"
+        user.Presses("Yes")
+
+        form.btnChangingAFNow.PerformClick()
+
+        Assert.Equal(99999999999.0F, Rows("select AirFilterMilage from service").Single()(0))
+    End Sub
+
+    <Fact>
     Public Sub AnsweringNoClearsBothBoxesAndStoresNothing()
         Dim form As AirFilter = OpenForm()
         form.txtCurrentMiles.Text = "42000"
