@@ -88,19 +88,23 @@ Public Class Car
         ' Open sits outside any Try, so a connection failure propagates to the caller.
         myConnection.Open()
         Dim intCarCount As Integer
-        Dim strSQL As String
-        strSQL = "select count(*) from car"
-        Dim myCommand As SqlCommand = New SqlCommand(strSQL, myConnection)
-        myCommand.CommandType = CommandType.Text
-        Dim dataReader As SqlDataReader
-        dataReader = myCommand.ExecuteReader()
-        While dataReader.Read()
-            ' count(*) yields one row, so this runs once. Any registered car makes the user a
-            ' returning one.
-            intCarCount = CInt(dataReader(0))
-        End While
-        dataReader.Close()
-        myConnection.Close()
+        Try
+            Dim strSQL As String
+            strSQL = "select count(*) from car"
+            Dim myCommand As SqlCommand = New SqlCommand(strSQL, myConnection)
+            myCommand.CommandType = CommandType.Text
+            Dim dataReader As SqlDataReader
+            dataReader = myCommand.ExecuteReader()
+            While dataReader.Read()
+                ' count(*) yields one row, so this runs once. Any registered car makes the user a
+                ' returning one.
+                intCarCount = CInt(dataReader(0))
+            End While
+            dataReader.Close()
+        Finally
+            ' A failed query still closes the connection and its reader before the error goes on.
+            myConnection.Close()
+        End Try
         ' test count query for returned recordset variable count
         If intCarCount = 0 Then
             Return True

@@ -48,8 +48,8 @@ Public Class Services
     ''' </summary>
     Dim insertOilUpdate As String
     ''' <summary>
-    ''' This flag is set in the oil update handlers and is not reset anywhere in this class. After
-    ''' one failure, every later success message from the same instance is suppressed.
+    ''' Set by the oil update handlers when their update fails; each of them clears it first, so
+    ''' it suppresses the success message of that call only.
     ''' </summary>
     Dim dataError As Boolean = False
     Dim setIdentityInsert As String
@@ -176,6 +176,8 @@ Public Class Services
                 ex.ErrorCode & ": " & ex.Message, ex.GetType().ToString())
             Return Nothing
 
+        Finally
+            myConnection.Close()
         End Try
 
     End Function
@@ -231,6 +233,8 @@ Public Class Services
             System.Windows.Forms.MessageBox.Show("Database Error # " & ex.ErrorCode & ": " & ex.Message, ex.GetType().ToString())
             Return Nothing
 
+        Finally
+            myConnection.Close()
         End Try
 
         Return carMilesMsg
@@ -325,6 +329,8 @@ Public Class Services
             ex.ErrorCode & ": " & ex.Message, ex.GetType().ToString())
             Return Nothing
 
+        Finally
+            myConnection.Close()
         End Try
 
         Return yearChangeNum
@@ -378,10 +384,15 @@ Public Class Services
         Catch ex As DataException
             System.Windows.Forms.MessageBox.Show(ex.Message, ex.GetType.ToString)
 
+        Catch ex As SqlTypes.SqlTypeException
+            System.Windows.Forms.MessageBox.Show(ex.Message, ex.GetType.ToString)
+
         Catch ex As SqlException
             System.Windows.Forms.MessageBox.Show("Database Error # " & _
                 ex.ErrorCode & ": " & ex.Message, ex.GetType().ToString())
 
+        Finally
+            myConnection.Close()
         End Try
 
 
@@ -408,8 +419,8 @@ Public Class Services
             myCommand.ExecuteNonQuery()
 
             ' Returns one row per distinct mileage and date pair, with the date moved 9 months
-            ' ahead. The loop keeps the row that arrives last.
-            myQuery = "select dateadd(month,9,DateAFChanged), AirFilterMilage from service group by AirFilterMilage,DateAFChanged having max(DateAFChanged) is not null"
+            ' ahead, in date order. The loop keeps the row that arrives last, the latest change.
+            myQuery = "select dateadd(month,9,DateAFChanged), AirFilterMilage from service group by AirFilterMilage,DateAFChanged having max(DateAFChanged) is not null order by DateAFChanged"
             myCommand = New SqlCommand(myQuery, myConnection)
             myCommand.CommandType = CommandType.Text
             myReader = myCommand.ExecuteReader()
@@ -441,6 +452,8 @@ Public Class Services
             System.Windows.Forms.MessageBox.Show("Database Error # " & _
                 ex.ErrorCode & ": " & ex.Message, ex.GetType().ToString())
 
+        Finally
+            myConnection.Close()
         End Try
 
     End Sub
@@ -488,6 +501,8 @@ Public Class Services
                 ex.ErrorCode & ": " & ex.Message, ex.GetType().ToString())
             Return Nothing
 
+        Finally
+            myConnection.Close()
         End Try
 
         Return numAFChanges
@@ -538,6 +553,8 @@ Public Class Services
                 ex.ErrorCode & ": " & ex.Message, ex.GetType().ToString())
             Return Nothing
 
+        Finally
+            myConnection.Close()
         End Try
 
         Return numAFChanges
@@ -594,6 +611,8 @@ Public Class Services
                 ex.ErrorCode & ": " & ex.Message, ex.GetType().ToString())
             Return Nothing
 
+        Finally
+            myConnection.Close()
         End Try
 
     End Function
@@ -643,6 +662,8 @@ Public Class Services
                 ex.ErrorCode & ": " & ex.Message, ex.GetType().ToString())
             Return Nothing
 
+        Finally
+            myConnection.Close()
         End Try
 
         Return carMilesMsg
@@ -725,6 +746,8 @@ Public Class Services
                 ex.ErrorCode & ": " & ex.Message, ex.GetType().ToString())
             Return Nothing
 
+        Finally
+            myConnection.Close()
         End Try
 
 
@@ -779,10 +802,15 @@ Public Class Services
         Catch ex As DataException
             System.Windows.Forms.MessageBox.Show(ex.Message, ex.GetType.ToString)
 
+        Catch ex As SqlTypes.SqlTypeException
+            System.Windows.Forms.MessageBox.Show(ex.Message, ex.GetType.ToString)
+
         Catch ex As SqlException
             System.Windows.Forms.MessageBox.Show("Database Error # " & _
                 ex.ErrorCode & ": " & ex.Message, ex.GetType().ToString())
 
+        Finally
+            myConnection.Close()
         End Try
 
     End Sub
@@ -808,8 +836,8 @@ Public Class Services
             myCommand.ExecuteNonQuery()
 
             ' Grouping by OilMilage pairs each recorded mileage with the latest date stored for
-            ' it, moved 5 months ahead.
-            myQuery = "select dateadd(month,5,max(DateOilChanged)), OilMilage from service group by OilMilage having max(DateOilChanged) is not null"
+            ' it, moved 5 months ahead. In date order, the loop keeps the latest change.
+            myQuery = "select dateadd(month,5,max(DateOilChanged)), OilMilage from service group by OilMilage having max(DateOilChanged) is not null order by max(DateOilChanged)"
 
             myCommand = New SqlCommand(myQuery, myConnection)
             myCommand.CommandType = CommandType.Text
@@ -840,6 +868,8 @@ Public Class Services
             System.Windows.Forms.MessageBox.Show("Database Error # " & _
                 ex.ErrorCode & ": " & ex.Message, ex.GetType().ToString())
 
+        Finally
+            myConnection.Close()
         End Try
 
 
@@ -890,6 +920,8 @@ Public Class Services
                 ex.ErrorCode & ": " & ex.Message, ex.GetType().ToString())
             Return Nothing
 
+        Finally
+            myConnection.Close()
         End Try
 
         Return numOILChanges
@@ -941,6 +973,8 @@ Public Class Services
                 ex.ErrorCode & ": " & ex.Message, ex.GetType().ToString())
             Return Nothing
 
+        Finally
+            myConnection.Close()
         End Try
 
         Return numOILChanges
@@ -985,6 +1019,8 @@ Public Class Services
             myConnection.Close()
         Catch ex As Exception
             MessageBox.Show("Problem inserting front brake service into database.")
+        Finally
+            myConnection.Close()
         End Try
     End Sub
 
@@ -1018,6 +1054,8 @@ Public Class Services
             myConnection.Close()
         Catch ex As Exception
             MessageBox.Show("Problem inserting rear brake service into database.")
+        Finally
+            myConnection.Close()
         End Try
 
     End Sub
@@ -1051,6 +1089,8 @@ Public Class Services
             myConnection.Close()
         Catch ex As Exception
             MessageBox.Show("Problem inserting front tires service into database.")
+        Finally
+            myConnection.Close()
         End Try
     End Sub
 
@@ -1084,6 +1124,8 @@ Public Class Services
             myConnection.Close()
         Catch ex As Exception
             MessageBox.Show("Problem inserting rear tires service into database.")
+        Finally
+            myConnection.Close()
         End Try
     End Sub
 
@@ -1116,6 +1158,8 @@ Public Class Services
             myConnection.Close()
         Catch ex As Exception
             MessageBox.Show("Problem inserting wiper blades service into database.")
+        Finally
+            myConnection.Close()
         End Try
     End Sub
 
@@ -1148,6 +1192,8 @@ Public Class Services
             myConnection.Close()
         Catch ex As Exception
             MessageBox.Show("Problem inserting electrical service into database.")
+        Finally
+            myConnection.Close()
         End Try
     End Sub
 
@@ -1180,6 +1226,8 @@ Public Class Services
             myConnection.Close()
         Catch ex As Exception
             MessageBox.Show("Problem inserting body paint service into database.")
+        Finally
+            myConnection.Close()
         End Try
     End Sub
 
@@ -1213,6 +1261,8 @@ Public Class Services
             myConnection.Close()
         Catch ex As Exception
             MessageBox.Show("Problem inserting brake fluid service into database.")
+        Finally
+            myConnection.Close()
         End Try
     End Sub
 
@@ -1245,6 +1295,8 @@ Public Class Services
             myConnection.Close()
         Catch ex As Exception
             MessageBox.Show("Problem inserting engine service into database.")
+        Finally
+            myConnection.Close()
         End Try
     End Sub
 
@@ -1276,6 +1328,8 @@ Public Class Services
             myConnection.Close()
         Catch ex As Exception
             MessageBox.Show("Problem inserting transmission service into database.")
+        Finally
+            myConnection.Close()
         End Try
     End Sub
 
@@ -1307,6 +1361,8 @@ Public Class Services
             myConnection.Close()
         Catch ex As Exception
             MessageBox.Show("Problem inserting altinator service into database.")
+        Finally
+            myConnection.Close()
         End Try
     End Sub
 
@@ -1346,6 +1402,8 @@ Public Class Services
             myConnection.Close()
         Catch ex As Exception
             MessageBox.Show("Problem inserting other wear and tear services into database.")
+        Finally
+            myConnection.Close()
         End Try
     End Sub
 
@@ -1385,6 +1443,8 @@ Public Class Services
             myConnection.Close()
         Catch ex As Exception
             MessageBox.Show("Problem inserting other miscellaneous services into database.")
+        Finally
+            myConnection.Close()
         End Try
     End Sub
 
@@ -1423,6 +1483,8 @@ Public Class Services
             myConnection.Close()
         Catch ex As Exception
             MessageBox.Show("Problem inserting other mechanical services into database.")
+        Finally
+            myConnection.Close()
         End Try
     End Sub
 
@@ -1636,6 +1698,8 @@ Public Class Services
             ' an empty ListBox rather than Nothing.
             MessageBox.Show(ex.Message & vbCrLf & ex.StackTrace, ex.GetType().ToString())
             tempMscListBox.Items.Clear()
+        Finally
+            myConnection.Close()
         End Try
 
         Return tempMscListBox
@@ -1716,6 +1780,8 @@ Public Class Services
         Catch ex As Exception
             MessageBox.Show(ex.Message & vbCrLf & ex.StackTrace, ex.GetType().ToString())
             tempWTListBox.Items.Clear()
+        Finally
+            myConnection.Close()
         End Try
 
         Return tempWTListBox
@@ -1796,6 +1862,8 @@ Public Class Services
             ' On error this method returns Nothing, while ShowMiscServices and ShowWTServices
             ' return an empty ListBox.
             Return Nothing
+        Finally
+            myConnection.Close()
         End Try
 
         Return tempMECListBox
@@ -1831,26 +1899,27 @@ Public Class Services
             System.Windows.Forms.MessageBox.Show("Database Error # " & _
                 ex.ErrorCode & ": " & ex.Message, ex.GetType().ToString())
 
+        Finally
+            myConnection.Close()
         End Try
 
     End Sub
 
     ''' <summary>
     ''' There is no WHERE clause, so every row of service gets the same OilLevel and OilCheckDate.
-    ''' OilLevelChecked and LastCheckAndOilLevel take the value from the last row they read, and
-    ''' that only works while all rows carry the same value. If service has no rows, nothing is
-    ''' stored, but no exception is raised and the success message still shows.
+    ''' OilLevelChecked and LastCheckAndOilLevel take the value from the last checked row they read,
+    ''' and that only works while all checked rows carry the same value. If service has no rows,
+    ''' nothing is stored, but no exception is raised and the success message still shows.
     ''' </summary>
     Public Sub UpdateFullOil()
+        dataError = False
         Try
             myConnection.Open()
 
             insertOilUpdate = "update service set OilLevel = 'FULL', OilCheckDate = @OilCheckDate"
             Dim myCommand As SqlCommand = New SqlCommand(insertOilUpdate, myConnection)
-            ' CStr formats the date as text in the current culture, for example "3/14/2013" under
-            ' en-US. The server then converts that text to the column's type under the
-            ' connection's date format.
-            myCommand.Parameters.AddWithValue("@OilCheckDate", CStr(datDate))
+            ' The date goes as a datetime value, so no culture's text form is involved.
+            myCommand.Parameters.AddWithValue("@OilCheckDate", datDate)
             myCommand.ExecuteNonQuery()
 
             myConnection.Close()
@@ -1868,10 +1937,12 @@ Public Class Services
             System.Windows.Forms.MessageBox.Show("Database Error # " & _
                 ex.ErrorCode & ": " & ex.Message, ex.GetType().ToString())
 
+        Finally
+            myConnection.Close()
         End Try
 
  
-        ' Shows success whenever no handled exception has occurred on this instance, even if the
+        ' Shows success whenever no handled exception has occurred in this call, even if the
         ' update changed no rows.
         If dataError <> True Then
             System.Windows.Forms.MessageBox.Show("Oil level of FULL has been inserted " & _
@@ -1884,12 +1955,13 @@ Public Class Services
     ''' Same as UpdateFullOil with HALF FULL. It stamps every row and gives a one-week interval.
     ''' </summary>
     Public Sub UpdateHalfOil()
+        dataError = False
         Try
             myConnection.Open()
 
             insertOilUpdate = "update service set OilLevel = 'HALF FULL', OilCheckDate = @OilCheckDate"
             Dim myCommand As SqlCommand = New SqlCommand(insertOilUpdate, myConnection)
-            myCommand.Parameters.AddWithValue("@OilCheckDate", CStr(datDate))
+            myCommand.Parameters.AddWithValue("@OilCheckDate", datDate)
             myCommand.ExecuteNonQuery()
 
             myConnection.Close()
@@ -1907,6 +1979,8 @@ Public Class Services
             System.Windows.Forms.MessageBox.Show("Database Error # " & _
                 ex.ErrorCode & ": " & ex.Message, ex.GetType().ToString())
 
+        Finally
+            myConnection.Close()
         End Try
 
 
@@ -1921,12 +1995,13 @@ Public Class Services
     ''' Same as UpdateFullOil with ADD A QUART. It stamps every row.
     ''' </summary>
     Public Sub UpdateAddOil()
+        dataError = False
         Try
             myConnection.Open()
 
             insertOilUpdate = "update service set OilLevel = 'ADD A QUART', OilCheckDate = @OilCheckDate"
             Dim myCommand As SqlCommand = New SqlCommand(insertOilUpdate, myConnection)
-            myCommand.Parameters.AddWithValue("@OilCheckDate", CStr(datDate))
+            myCommand.Parameters.AddWithValue("@OilCheckDate", datDate)
             myCommand.ExecuteNonQuery()
 
             myConnection.Close()
@@ -1944,6 +2019,8 @@ Public Class Services
             System.Windows.Forms.MessageBox.Show("Database Error # " & _
                 ex.ErrorCode & ": " & ex.Message, ex.GetType().ToString())
 
+        Finally
+            myConnection.Close()
         End Try
 
 
@@ -2009,6 +2086,8 @@ Public Class Services
 
             Return False
 
+        Finally
+            myConnection.Close()
         End Try
 
 
@@ -2039,13 +2118,12 @@ Public Class Services
             myCommand.CommandType = CommandType.Text
             myReader = myCommand.ExecuteReader()
             Do While myReader.Read()
-                ' A row whose OilLevel is a single space counts as never checked. A NULL OilLevel
-                ' cannot convert to String, and the resulting InvalidCastException is not one of
-                ' the caught types, so it reaches the caller. The loop keeps the values from the
-                ' last row read.
-                Dim temp As String = myReader(1)
-                If temp = " " Then
-                    oilCheck = "NEVER"
+                ' A row whose OilLevel is a single space or NULL was recorded after the last check,
+                ' so it counts as never checked only while no checked row has been read. The loop
+                ' keeps the values from the last checked row read.
+                Dim temp As String = myReader(1).ToString()
+                If temp.Trim() = "" Then
+                    If oilCheck = "" Then oilCheck = "NEVER"
                 Else
                     oilCheckedDate = myReader(0)
                     oilCheck = myReader(1)
@@ -2058,16 +2136,15 @@ Public Class Services
             ' is NEVER, the date stays Date.MinValue, but the day count is not used.
             daysToCheck = dateToday.Subtract(oilCheckedDate).Days
 
-            ' FULL allows 14 days and HALF FULL allows 7. At exactly 14 or exactly 7 days, none of
-            ' these branches matches and no message is shown.
-            If oilCheck = "FULL" And daysToCheck > 14 Then
+            ' FULL allows 14 days and HALF FULL allows 7; on the 14th or 7th day the check is due.
+            If oilCheck = "FULL" And daysToCheck >= 14 Then
                 MessageBox.Show("Please check your oil level as soon as possible because it's been" & vbCrLf & _
                                 " past 2 weeks since it was last checked.")
             ElseIf oilCheck = "FULL" And daysToCheck < 14 Then
                 MessageBox.Show("Your oil level was FULL when it was last checked on " & oilCheckedDate _
                                 & "." & vbCrLf & "Please check your oil level in " & 14 - daysToCheck _
                                 & " days.")
-            ElseIf oilCheck = "HALF FULL" And daysToCheck > 7 Then
+            ElseIf oilCheck = "HALF FULL" And daysToCheck >= 7 Then
                 MessageBox.Show("Your oil level was HALF FULL when it was last checked and it's been over a week since it was checked. " & vbCrLf & "Please check it as soon as possible.")
             ElseIf oilCheck = "HALF FULL" And daysToCheck < 7 Then
                 MessageBox.Show("Your oil level was HALF FULL when it was last checked on " & oilCheckedDate _
@@ -2094,6 +2171,8 @@ Public Class Services
             System.Windows.Forms.MessageBox.Show("Database Error# " & _
                    ex.ErrorCode & ": " & ex.Message, ex.GetType().ToString)
 
+        Finally
+            myConnection.Close()
         End Try
 
 
@@ -2143,6 +2222,8 @@ Public Class Services
 
             Return False
 
+        Finally
+            myConnection.Close()
         End Try
 
     End Function

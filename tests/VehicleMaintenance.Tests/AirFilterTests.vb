@@ -51,6 +51,20 @@ Public Class AirFilterTests
     End Sub
 
     <Fact>
+    Public Sub ADateBeforeTheServersRangeIsReportedAndTheNextChangeStillShown()
+        Dim form As AirFilter = OpenForm()
+        form.txtCurrentMiles.Text = "42000"
+        form.txtDateAirFilterChanged.Text = "05/31/201"
+        user.Presses("Yes")
+
+        form.btnChangingAFNow.PerformClick()
+
+        Assert.StartsWith("SqlDateTime overflow.", user.Messages(1))
+        Assert.StartsWith(" Your next Air Filter Change will be at ", user.Messages(2))
+        Assert.Empty(Rows("select * from service"))
+    End Sub
+
+    <Fact>
     Public Sub AnsweringNoClearsBothBoxesAndStoresNothing()
         Dim form As AirFilter = OpenForm()
         form.txtCurrentMiles.Text = "42000"

@@ -53,6 +53,18 @@ Public Class OilTests
     End Sub
 
     <Fact>
+    Public Sub AServiceRecordedAfterTheCheckKeepsItsReminder()
+        OilChanged(40000, #1/10/2013#)
+        Rows("update service set OilLevel = 'FULL', OilCheckDate = @p0", Today.AddDays(-3))
+        Serviced(41000, #2/1/2013#, Sub(service) service.SubmitWipersService())
+
+        Dim services As New Services()
+        services.LastCheckAndOilLevel()
+
+        Assert.Equal({"Your oil level was FULL when it was last checked on " & CStr(Today.AddDays(-3)) & "." & vbCrLf & "Please check your oil level in 11 days."}, user.Messages)
+    End Sub
+
+    <Fact>
     Public Sub RecordingAChangeStoresOneRowAndTellsTheNextChange()
         Dim form As Oil = OpenForm()
         form.txtCurrentMiles.Text = "40000"
@@ -121,6 +133,22 @@ Public Class OilTests
         user.Messages.Clear()
         OpenForm()
         Assert.Empty(user.Messages)
+    End Sub
+
+    <Fact>
+    Public Sub UnderADayFirstCultureTheCheckIsStoredForToday()
+        OilChanged(40000, #1/10/2013#)
+        Dim culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-GB")
+        Try
+            Dim checker As OilChecker = user.Open(New OilChecker())
+            checker.radFull.Checked = True
+            checker.btnSubmit.PerformClick()
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = culture
+        End Try
+
+        Assert.Equal({"FULL", Today}, Rows("select OilLevel, OilCheckDate from service").Single())
     End Sub
 
     <Theory>
