@@ -27,6 +27,7 @@ Public Class Oil
                 Dim oilChecker As New OilChecker()
 
                 oilChecker.ShowDialog()
+                oilChecker.Dispose()
             Else
                 services.LastCheckAndOilLevel()
             End If

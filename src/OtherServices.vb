@@ -201,6 +201,7 @@ Public Class OtherServices
 
         ' ShowDialog blocks this form until the past services window closes.
         objFrmPastServices.ShowDialog()
+        objFrmPastServices.Dispose()
     End Sub
 
     ''' <summary>

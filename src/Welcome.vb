@@ -12,6 +12,7 @@ Public Class Welcome
         Dim filter As New AirFilter()
         filter.strCar = strCarForService
         filter.ShowDialog()
+        filter.Dispose()
     End Sub
 
     Private Sub btnExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnExit.Click
@@ -22,12 +23,14 @@ Public Class Welcome
         Dim other As New OtherServices()
         other.strCar = strCarForService
         other.ShowDialog()
+        other.Dispose()
     End Sub
 
     Private Sub btnOil_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOil.Click
         Dim oilForm As New Oil()
         oilForm.strCar = strCarForService
         oilForm.ShowDialog()
+        oilForm.Dispose()
     End Sub
 
     Private Sub WelcomeNewUser_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
