@@ -11,7 +11,7 @@ Public Class OtherServices
         If (IsValid()) = True Then
             ' IsValid has already passed, so CSng and CDate get text they can convert; without
             ' that check they throw here.
-            Dim object1 As New Services(CSng(Me.txtCurrentMiles.Text.Trim()), CDate(Me.txtDateServiced.Text.Trim()), Me.txtOtherDescMech.Text.Trim(), Me.txtOtherDescMisc.Text.Trim(), Me.txtOtherDescWT.Text.Trim())
+            Dim service As New Services(CSng(Me.txtCurrentMiles.Text.Trim()), CDate(Me.txtDateServiced.Text.Trim()), Me.txtOtherDescMech.Text.Trim(), Me.txtOtherDescMisc.Text.Trim(), Me.txtOtherDescWT.Text.Trim())
 
             ' This fires only when no box is ticked and all three descriptions are empty.
             If Me.chkAltinator.Checked = False And Me.chkBodyPaint.Checked = False And Me.chkElectrical.Checked = False And Me.chkEngine.Checked = False _
@@ -52,59 +52,59 @@ Public Class OtherServices
                     ' Each ticked box causes its own Submit call on the same object, so one click
                     ' can save several jobs sharing the same mileage and date.
                     If Me.chkFrontBrkPads.Checked = True Then
-                        object1.SubmitFrontBrakePadService()
+                        service.SubmitFrontBrakePadService()
                     End If
 
                     If Me.chkRearBrkPads.Checked = True Then
-                        object1.SubmitRearBrakePadService()
+                        service.SubmitRearBrakePadService()
                     End If
 
                     If Me.chkFrontTires.Checked = True Then
-                        object1.SubmitFrontTireService()
+                        service.SubmitFrontTireService()
                     End If
 
                     If Me.chkRearTires.Checked = True Then
-                        object1.submitRearTireService()
+                        service.submitRearTireService()
                     End If
 
                     If Me.chkWipers.Checked = True Then
-                        object1.SubmitWipersService()
+                        service.SubmitWipersService()
                     End If
 
                     If Me.chkElectrical.Checked = True Then
-                        object1.SubmitElectricalService()
+                        service.SubmitElectricalService()
                     End If
 
                     If Me.chkBodyPaint.Checked = True Then
-                        object1.SubmitBodyAndPaintService()
+                        service.SubmitBodyAndPaintService()
                     End If
 
                     If Me.chkFluid.Checked = True Then
-                        object1.SubmitFluidService()
+                        service.SubmitFluidService()
                     End If
 
                     If Me.chkEngine.Checked = True Then
-                        object1.SubmitEngineService()
+                        service.SubmitEngineService()
                     End If
 
                     If Me.chkTransmission.Checked = True Then
-                        object1.SubmitTransmissionService()
+                        service.SubmitTransmissionService()
                     End If
 
                     If Me.chkAltinator.Checked = True Then
-                        object1.SubmitAltinatorService()
+                        service.SubmitAltinatorService()
                     End If
 
                     If Me.chkOtherWT.Checked = True Then
-                        object1.SubmitOtherWTService()
+                        service.SubmitOtherWTService()
                     End If
 
                     If Me.chkOtherMisc.Checked = True Then
-                        object1.SubmitOtherMiscService()
+                        service.SubmitOtherMiscService()
                     End If
 
                     If Me.chkOtherMech.Checked = True Then
-                        object1.SubmitOtherMechService()
+                        service.SubmitOtherMechService()
                     End If
                     ' Submit is disabled after saving so the same jobs cannot be saved twice.
                     ' Nothing in this form enables it again.
@@ -230,7 +230,7 @@ Public Class OtherServices
 
     End Sub
 
-    Private Sub ServicesRenvevik_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
+    Private Sub OtherServices_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
         Dim dteToday As Date
 
         dteToday = Today

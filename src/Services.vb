@@ -1531,15 +1531,15 @@ Public Class Services
             ' For example, a count of 3 gives slots 0 to 3. The extra slot stays Nothing, and the
             ' IsNot Nothing test below skips it.
             Dim updatedAFDescArray(totalAFChange) As String
-            Dim updatedAFSpeedArray(totalAFChange) As String
+            Dim updatedAFMilesArray(totalAFChange) As String
             Dim updatedAFDateArray(totalAFChange) As String
             Dim updatedAFTypeArray(totalAFChange) As String
-            Dim yes = "N"
+            Dim yesAirFilter = "N"
             Dim yesOil = "N"
 
             Do While myReader.Read()
                 updatedAFDescArray(i) = myReader(0)
-                updatedAFSpeedArray(i) = myReader(1)
+                updatedAFMilesArray(i) = myReader(1)
                 updatedAFDateArray(i) = myReader(2)
                 updatedAFTypeArray(i) = myReader(3)
                 i = i + 1
@@ -1554,15 +1554,15 @@ Public Class Services
                     ' cut, so their rows run wider. FormatNumber(..., 0) rounds the mileage and
                     ' adds group separators, for example "42000" becomes "42,000" under en-US.
                     tempMscListBox.Items.Add("DESCRIPTION:  " & updatedAFDescArray(i).Trim.PadRight(23, " "c) & _
-                                             "       MILAGE ON CAR:  " & FormatNumber(updatedAFSpeedArray(i), 0) & _
+                                             "       MILAGE ON CAR:  " & FormatNumber(updatedAFMilesArray(i), 0) & _
                                              "      DATE AIR FILTER CHANGED:  " & updatedAFDateArray(i) & _
                                              "    SERVICE TYPE:  " & updatedAFTypeArray(i))
-                    yes = "Y"
+                    yesAirFilter = "Y"
                 End If
 
             Next
 
-            If yes = "Y" Then
+            If yesAirFilter = "Y" Then
                 tempMscListBox.Items.Add(vbCrLf)
             End If
 
@@ -1588,14 +1588,14 @@ Public Class Services
 
             i = 0
             Dim updatedOILDescArray(totalOILChange) As String
-            Dim updatedOILSpeedArray(totalOILChange) As String
+            Dim updatedOILMilesArray(totalOILChange) As String
             Dim updatedOILDateArray(totalOILChange) As String
             Dim updatedOILTypeArray(totalOILChange) As String
             Dim updatedOILAllArray(totalOILChange) As String
 
             Do While myReader.Read()
                 updatedOILDescArray(i) = myReader(0)
-                updatedOILSpeedArray(i) = myReader(1)
+                updatedOILMilesArray(i) = myReader(1)
                 updatedOILDateArray(i) = myReader(2)
                 updatedOILTypeArray(i) = myReader(3)
                 i = i + 1
@@ -1613,13 +1613,13 @@ Public Class Services
                         tempMscListBox.Items.Clear()
 
                         tempMscListBox.Items.Add("DESCRIPTION:  " & updatedOILDescArray(i).Trim.PadRight(23, " "c) & _
-                                     "       MILAGE ON CAR:  " & FormatNumber(updatedOILSpeedArray(i), 0) & _
+                                     "       MILAGE ON CAR:  " & FormatNumber(updatedOILMilesArray(i), 0) & _
                                      "      DATE AIR FILTER CHANGED:  " & updatedOILDateArray(i) & _
                                      "    SERVICE TYPE:  " & updatedOILTypeArray(i))
                         yesOil = "Y"
                     Else
                         tempMscListBox.Items.Add("DESCRIPTION:  " & updatedOILDescArray(i) & _
-                                                 "       MILAGE ON CAR:  " & FormatNumber(updatedOILSpeedArray(i), 0) & _
+                                                 "       MILAGE ON CAR:  " & FormatNumber(updatedOILMilesArray(i), 0) & _
                                                  "      DATE AIR FILTER CHANGED:  " & updatedOILDateArray(i) & _
                                                  "    SERVICE TYPE:  " & updatedOILTypeArray(i))
                         yesOil = "Y"
@@ -1653,13 +1653,13 @@ Public Class Services
             i = 0
 
             Dim updatedMscDescArray(totalMiscServ) As String
-            Dim updatedMSpeedArray(totalMiscServ) As String
+            Dim updatedMscMilesArray(totalMiscServ) As String
             Dim updatedMscDateArray(totalMiscServ) As String
             Dim updatedMscTypeArray(totalMiscServ) As String
 
             Do While myReader.Read()
                 updatedMscDescArray(i) = myReader(0)
-                updatedMSpeedArray(i) = myReader(1)
+                updatedMscMilesArray(i) = myReader(1)
                 updatedMscDateArray(i) = myReader(2)
                 updatedMscTypeArray(i) = myReader(3)
                 i = i + 1
@@ -1671,13 +1671,13 @@ Public Class Services
                     If tempMscListBox.Items.Count = 0 Then
                         tempMscListBox.Items.Clear()
                         tempMscListBox.Items.Add("DESCRIPTION:  " & updatedMscDescArray(i).Trim.PadRight(23, " "c) & _
-                                                 "       MILAGE ON CAR:  " & FormatNumber(updatedMSpeedArray(i), 0) & _
+                                                 "       MILAGE ON CAR:  " & FormatNumber(updatedMscMilesArray(i), 0) & _
                                              "      DATE AIR FILTER CHANGED:  " & updatedMscDateArray(i) & _
                                              "    SERVICE TYPE:  " & updatedMscTypeArray(i))
 
                     Else
                         tempMscListBox.Items.Add("DESCRIPTION:  " & updatedMscDescArray(i).Trim.PadRight(23, " "c) & _
-                                                 "       MILAGE ON CAR:  " & FormatNumber(updatedMSpeedArray(i), 0) & _
+                                                 "       MILAGE ON CAR:  " & FormatNumber(updatedMscMilesArray(i), 0) & _
                                              "      DATE AIR FILTER CHANGED:  " & updatedMscDateArray(i) & _
                                              "    SERVICE TYPE:  " & updatedMscTypeArray(i))
 
@@ -1738,13 +1738,13 @@ Public Class Services
             Dim i = 0
 
             Dim updatedWTDescArray(totalWTservice) As String
-            Dim updatedWTSpeedArray(totalWTservice) As String
+            Dim updatedWTMilesArray(totalWTservice) As String
             Dim updatedWTDateArray(totalWTservice) As String
             Dim updatedWTTypeArray(totalWTservice) As String
 
             Do While myReader.Read()
                 updatedWTDescArray(i) = myReader(0)
-                updatedWTSpeedArray(i) = myReader(1)
+                updatedWTMilesArray(i) = myReader(1)
                 updatedWTDateArray(i) = myReader(2)
                 updatedWTTypeArray(i) = myReader(3)
                 i = i + 1
@@ -1762,7 +1762,7 @@ Public Class Services
                     ' Unlike the Miscellaneous list, descriptions here are padded to 15 characters
                     ' without Trim.
                     tempWTListBox.Items.Add("DESCRIPTION:  " & updatedWTDescArray(i).PadRight(15, " "c) & _
-                                      "       MILAGE ON CAR:  " & FormatNumber(updatedWTSpeedArray(i), 0) & _
+                                      "       MILAGE ON CAR:  " & FormatNumber(updatedWTMilesArray(i), 0) & _
                                   "      DATE SERVICED:  " & updatedWTDateArray(i) & _
                                   "    SERVICE TYPE:  " & updatedWTTypeArray(i))
 
@@ -1819,13 +1819,13 @@ Public Class Services
             Dim i = 0
 
             Dim updatedMECDescArray(totalMECservice) As String
-            Dim updatedMECSpeedArray(totalMECservice) As String
+            Dim updatedMECMilesArray(totalMECservice) As String
             Dim updatedMECDateArray(totalMECservice) As String
             Dim updatedMECTypeArray(totalMECservice) As String
 
             Do While myReader.Read()
                 updatedMECDescArray(i) = myReader(0)
-                updatedMECSpeedArray(i) = myReader(1)
+                updatedMECMilesArray(i) = myReader(1)
                 updatedMECDateArray(i) = myReader(2)
                 updatedMECTypeArray(i) = myReader(3)
                 i = i + 1
@@ -1841,7 +1841,7 @@ Public Class Services
                     ' Padded to 18 characters and not trimmed. Longer descriptions push the later
                     ' columns right.
                     tempMECListBox.Items.Add("DESCRIPTION:  " & updatedMECDescArray(i).PadRight(18, " "c) & _
-                                      "       MILAGE ON CAR:  " & FormatNumber(updatedMECSpeedArray(i), 0) & _
+                                      "       MILAGE ON CAR:  " & FormatNumber(updatedMECMilesArray(i), 0) & _
                                   "      DATE SERVICED:  " & updatedMECDateArray(i) & _
                                   "    SERVICE TYPE:  " & updatedMECTypeArray(i))
 
@@ -2039,7 +2039,7 @@ Public Class Services
     Public Function OilLevelChecked() As Boolean
         Dim oilCheckedDate As Date
         Dim dateToday As Date = System.DateTime.Today()
-        Dim dateOneThere As Boolean
+        Dim checkedToday As Boolean
         Dim myQuery As String
         Dim myCommand As SqlCommand
         Dim myReader As SqlDataReader
@@ -2059,12 +2059,12 @@ Public Class Services
             ' Date.Today has no time part, so this equality needs the stored check date to be at
             ' midnight too.
             If (oilCheckedDate = dateToday) Then
-                dateOneThere = True
+                checkedToday = True
             End If
 
             myConnection.Close()
 
-            If dateOneThere = True Then
+            If checkedToday = True Then
                 Return True
             Else
                 Return False

@@ -33,7 +33,7 @@ Public Class Welcome
         oilForm.Dispose()
     End Sub
 
-    Private Sub WelcomeNewUser_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub Welcome_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim currentFolderForProject As String
         If System.Diagnostics.Debugger.IsAttached Then
             ' Under the debugger the startup folder is two levels below the project, so resources
