@@ -13,8 +13,7 @@ Public Class AirFilter
 
         'SET THE DATE AND MODEL TO LABEL CONTROLS WHEN FORM IS LOADED
 
-        Dim theDate As Date = Today
-        lblDate.Text = theDate
+        lblDate.Text = Today
         lblCarModel.Text = "For Your " + strCar
 
         lblMiles.Text = service.GetCarMilesAF() 'Get the miles

@@ -1,12 +1,10 @@
 Public Class Oil
     Public strCar As String
-    Dim datLastChangeDate As Date
     Private services As New Services
 
 
     Private Sub Oil_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        Dim dateServer As Date = Today()
-        lblDate.Text = dateServer
+        lblDate.Text = Today()
 
         lblCarModel.Text = "For Your " & strCar
 

@@ -231,13 +231,9 @@ Public Class OtherServices
     End Sub
 
     Private Sub OtherServices_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
-        Dim dteToday As Date
-
-        dteToday = Today
-
         ' CStr formats the date with the current culture. Since Today has no time part, only the
         ' date is shown.
-        Me.lblDate.Text = CStr(dteToday)          'shows todays date label
+        Me.lblDate.Text = CStr(Today)          'shows todays date label
 
         Me.lblCarModel.Text = strCar
     End Sub

@@ -1,9 +1,4 @@
 Public Class PastServices
-    Dim intAirCount As Integer
-    Dim intOilCount As Integer
-    Dim intServMiscCount As Integer
-    Dim intServWtCount As Integer
-    Dim intServMechCount As Integer
     ''' <summary>
     ''' A single Services instance serves all three lists for the life of this form.
     ''' </summary>

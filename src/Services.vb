@@ -52,7 +52,6 @@ Public Class Services
     ''' it suppresses the success message of that call only.
     ''' </summary>
     Dim dataError As Boolean = False
-    Dim setIdentityInsert As String
 
     ''' <summary>
     ''' Stores the values the Submit methods send. CurrentMiles becomes ServMilage, DateServiced
@@ -346,10 +345,6 @@ Public Class Services
         Dim myCommand As SqlCommand
         Dim numRecordsInserted As Integer
 
-        Dim airFilterMilage As Single = currentMiles
-        Dim dateAFChanged As Date = DateOfChange
-        Dim todayDate As Date = today
-
         Try
 
             myConnection.Open()
@@ -362,15 +357,15 @@ Public Class Services
             Dim AFM As New SqlParameter
             AFM.ParameterName = "@AirFilterMilage"
             ' A Single value makes the parameter type SqlDbType.Real.
-            AFM.Value = airFilterMilage
+            AFM.Value = currentMiles
             myCommand.Parameters.Add(AFM)
             Dim DAFC As New SqlParameter
             DAFC.ParameterName = "@DateAFChanged"
-            DAFC.Value = dateAFChanged
+            DAFC.Value = DateOfChange
             myCommand.Parameters.Add(DAFC)
             Dim TD As New SqlParameter
             TD.ParameterName = "@TodayDate"
-            TD.Value = todayDate
+            TD.Value = today
             myCommand.Parameters.Add(TD)
             numRecordsInserted = myCommand.ExecuteNonQuery()
 
@@ -765,10 +760,6 @@ Public Class Services
         Dim myCommand As SqlCommand
         Dim numRecordsInserted As Integer
 
-        Dim oilMilage As Single = currentMiles
-        Dim dateOilChanged As Date = DateOfChange
-        Dim todayDate As Date = today
-
         Try
 
             myConnection.Open()
@@ -779,15 +770,15 @@ Public Class Services
             myCommand = New SqlCommand(myQuery, myConnection)
             Dim OM As New SqlParameter
             OM.ParameterName = "@OilMilage"
-            OM.Value = oilMilage
+            OM.Value = currentMiles
             myCommand.Parameters.Add(OM)
             Dim DOC As New SqlParameter
             DOC.ParameterName = "@DateOilChangeDate"
-            DOC.Value = dateOilChanged
+            DOC.Value = DateOfChange
             myCommand.Parameters.Add(DOC)
             Dim TD As New SqlParameter
             TD.ParameterName = "@TodayDate"
-            TD.Value = todayDate
+            TD.Value = today
             myCommand.Parameters.Add(TD)
             numRecordsInserted = myCommand.ExecuteNonQuery()
 
@@ -1591,7 +1582,6 @@ Public Class Services
             Dim updatedOILMilesArray(totalOILChange) As String
             Dim updatedOILDateArray(totalOILChange) As String
             Dim updatedOILTypeArray(totalOILChange) As String
-            Dim updatedOILAllArray(totalOILChange) As String
 
             Do While myReader.Read()
                 updatedOILDescArray(i) = myReader(0)
