@@ -121,7 +121,7 @@ Partial Class PastServices
         Me.btnClearMechanical.Text = "Clear Mechanical"
         Me.btnClearMechanical.UseVisualStyleBackColor = True
         '
-        'PastServicesRenvevik
+        'PastServices
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
@@ -136,7 +136,7 @@ Partial Class PastServices
         Me.Controls.Add(Me.btnShowMech)
         Me.Controls.Add(Me.btnShowWT)
         Me.Controls.Add(Me.btnShowMisc)
-        Me.Name = "PastServicesRenvevik"
+        Me.Name = "PastServices"
         Me.Text = "Past Services"
         Me.ResumeLayout(False)
 
